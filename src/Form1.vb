@@ -17,7 +17,7 @@ Public Class Form1
 
 
     <DllImport("kernel32", EntryPoint:="LoadLibraryA", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)>
-    Private Shared Function LoadLibrary(<MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpLibFileName As String) As Long
+    Private Shared Function LoadLibrary(<MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpLibFileName As String) As IntPtr
     End Function
 
 
@@ -240,12 +240,18 @@ Public Class Form1
             ' Parsing comes first. A FormatException from a bad field leaves nothing registered
             ' and IsConnected unchanged.
             ReadValuesFromControls()
-            AHid_register(OutputHandle, VID, PID, InterfaceID, OutputReportID, OutputReportSize, AHID_REPORT_TYPE_OUTPUT)
-            AHid_register(InputHandle, VID, PID, InterfaceID, InputReportID, InputReportSize, AHID_REPORT_TYPE_INPUT)
-            ButtonConnect.Text = "Disconnect"
+            Dim r1 As Integer = AHid_register(OutputHandle, VID, PID, InterfaceID, OutputReportID, OutputReportSize, AHID_REPORT_TYPE_OUTPUT)
+            Dim r2 As Integer = AHid_register(InputHandle, VID, PID, InterfaceID, InputReportID, InputReportSize, AHID_REPORT_TYPE_INPUT)
+            If r1 = AHID_OK AndAlso r2 = AHID_OK Then
+                ButtonConnect.Text = "Disconnect"
 
-            TextBoxStatus.Text = "connected"
-            IsConnected = True
+                TextBoxStatus.Text = "connected"
+                IsConnected = True
+            Else
+                ' A failed registration leaves IsConnected False; a handle that did register is released.
+                If r1 = AHID_OK Then AHid_deregister(OutputHandle)
+                If r2 = AHID_OK Then AHid_deregister(InputHandle)
+            End If
         End If
 
         ' Runs after either branch, so the "connected" or "disconnected" text is at once replaced
