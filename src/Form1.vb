@@ -71,13 +71,13 @@ Public Class Form1
 
     Public GUID As Byte()
 
-    Public OutputHandle As IntPtr
+    Public OutputHandle As Integer
     Public OutputReportID As Integer
     Public OutputReportSize As Integer
     Public OutputCounter As Integer
     Public OutputBuffer As Byte()
 
-    Public InputHandle As IntPtr
+    Public InputHandle As Integer
     Public InputReportID As Integer
     Public InputReportSize As Integer
     Public InputCounter As Integer
@@ -200,7 +200,7 @@ Public Class Form1
     Private Sub SetGUID()
 
         Dim bytesProcessed As Integer
-        Dim res As Integer = AHid_identify(CInt(OutputHandle), GUID, TMP_BUFFER_SIZE, bytesProcessed)
+        Dim res As Integer = AHid_identify(OutputHandle, GUID, TMP_BUFFER_SIZE, bytesProcessed)
 
         If res = AHID_OK Then
             TextBoxGUID.Text = System.Text.Encoding.ASCII.GetString(GUID)
@@ -210,7 +210,7 @@ Public Class Form1
 
     Private Sub Find()
 
-        Dim r As Integer = AHid_find(CInt(OutputHandle))
+        Dim r As Integer = AHid_find(OutputHandle)
 
         If r = AHID_OK Then
             SetGUID()
@@ -277,7 +277,7 @@ Public Class Form1
         ' At most 100 reports are drained per tick. The loop relies only on bytesRead, not on the
         ' return code.
         For i = 0 To 99
-            AHid_read(CInt(InputHandle), buffer, InputReportSize, bytesRead)
+            AHid_read(InputHandle, buffer, InputReportSize, bytesRead)
 
             If bytesRead <> 0 Then
 
@@ -311,7 +311,7 @@ Public Class Form1
         Dim loops As Integer = Convert.ToInt32(TextBoxOutputLoops.Text, 10)
 
         For i = 0 To loops - 1
-            AHid_write(CInt(OutputHandle), OutputBuffer, OutputReportSize, bytesWritten)
+            AHid_write(OutputHandle, OutputBuffer, OutputReportSize, bytesWritten)
             ' The counter counts calls, whatever AHid_write returns. Zero or negative loops send
             ' nothing.
             OutputCounter = OutputCounter + 1

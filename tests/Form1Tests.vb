@@ -129,8 +129,8 @@ Public Class Form1Tests
         Field("TextBoxVID").Text = "XYZ"
         Assert.Throws(Of FormatException)(Sub() Click("ButtonConnect"))
         Assert.False(Form.IsConnected)
-        Assert.Equal(IntPtr.Zero, Form.OutputHandle)
-        Assert.Equal(IntPtr.Zero, Form.InputHandle)
+        Assert.Equal(0, Form.OutputHandle)
+        Assert.Equal(0, Form.InputHandle)
     End Sub
 
 End Class
