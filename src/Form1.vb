@@ -5,7 +5,7 @@ Imports System.IO
 
 Public Class Form1
     Const TMP_BUFFER_SIZE As Integer = 1000
-    Const TIMER_INTERVAL As Integer = 100
+    Const MAX_INPUT_LINES As Integer = 100
 
     Const MAX_REPORT_SIZE As Integer = 64
 
@@ -285,7 +285,7 @@ Public Class Form1
 
                 ' Checked before the increment, so the list is cleared on reports 1, 101, 201 and
                 ' so on. It never holds more than 100 lines, with the newest on top.
-                If InputCounter Mod TIMER_INTERVAL = 0 Then
+                If InputCounter Mod MAX_INPUT_LINES = 0 Then
                     ListBoxInputData.Items.Clear()
                 End If
 
