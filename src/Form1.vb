@@ -168,9 +168,9 @@ Public Class Form1
     Private Sub Init()
 
         Try
-            Dim utf8Parm As Byte() = System.Text.Encoding.ASCII.GetBytes("")
+            Dim parm As Byte() = System.Text.Encoding.ASCII.GetBytes("")
 
-            Dim r As Integer = AHid_init(utf8Parm)
+            Dim r As Integer = AHid_init(parm)
 
             If r = AHID_OK Then
 
