@@ -84,7 +84,7 @@ Public Class Form1
 
     Private Sub LoadUnmanagedDll()
 
-        ' a) This method uses the Win32 API to load a DLL in an unmanaged way
+        ' This method uses the Win32 API to load a DLL in an unmanaged way
 
         Dim pathDll As String = Path.Combine(Application.StartupPath, If(Environment.Is64BitProcess, "x64\", "Win32\"), "AHid.dll")
 
